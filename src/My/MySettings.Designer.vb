@@ -31,4 +31,14 @@ Namespace My
             End Set
         End Property
     End Class
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        Friend ReadOnly Property Settings() As Global.Horario_Alumnos.My.MySettings
+            Get
+                Return Global.Horario_Alumnos.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace

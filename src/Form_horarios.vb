@@ -464,6 +464,23 @@ Public Class Form_horarios
     End Function
 
     ''' <summary>
+    ''' Gives each of the term's first MAX_MATERIAS subjects, in the order of Genera_lista_materias,
+    ''' its own background and letter colour. Unused entries keep no subject key.
+    ''' </summary>
+    Private Function Genera_colores_materias(ByVal DT_horarios As DataTable, ByVal ciclo As String, ByVal periodo As String) As COLORxMATERIA()
+        Dim colores_fondo() As Color = {Color.LightSkyBlue, Color.LightGreen, Color.Khaki, Color.LightPink, Color.LightSalmon, _
+                                        Color.Plum, Color.PaleTurquoise, Color.Wheat, Color.LightSteelBlue, Color.PaleGreen, _
+                                        Color.Thistle, Color.NavajoWhite, Color.LightCoral, Color.Aquamarine, Color.Silver}
+        Dim lista_colores(MAX_MATERIAS) As COLORxMATERIA
+        Dim materias As ArrayList = Genera_lista_materias(DT_horarios, ciclo, periodo)
+
+        For i As Int16 = 0 To Math.Min(materias.Count, MAX_MATERIAS) - 1
+            lista_colores(i) = New COLORxMATERIA(colores_fondo(i), Color.Black, materias(i))
+        Next
+        Return lista_colores
+    End Function
+
+    ''' <summary>
     ''' Reads a year from characters 0 to 3 and another from characters 5 to 8, skipping character
     ''' 4. A ciclo shorter than 9 characters throws.
     ''' </summary>

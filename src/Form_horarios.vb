@@ -338,8 +338,9 @@ Public Class Form_horarios
                                 hora_inicio = hora_inicio + 1
                                 renglon_horas = CDbl(dataset_horario.Tables(0).Rows(i)("hora_inicio")) + hora_inicio
                                 ' dataset_horarios.Tables(0).Rows.Count-1 <- es el numero de renglones
+                                ' Only the grid's columns are written: the DOMINGO slot has none.
                                 If i + 1 > dataset_horario.Tables(0).Rows.Count - 1 Then
-                                    renglon_rw.SetValues(renglon_datos)
+                                    renglon_rw.SetValues(renglon_datos.Take(dv_horario.ColumnCount).ToArray())
                                     ' All seven slots are cleared so that no text carries over
                                     ' into the next grid row.
                                     renglon_datos(LUNES) = "" : renglon_datos(MARTES) = "" : renglon_datos(MIERCOLES) = "" : renglon_datos(JUEVES) = "" : renglon_datos(VIERNES) = "" : renglon_datos(SABADO) = "" : renglon_datos(DOMINGO) = ""
@@ -349,21 +350,21 @@ Public Class Form_horarios
                                     ' If the next class starts in a different grid row, this row
                                     ' is complete and can be written now.
                                     If Not Regresa_renglon(dataset_horario.Tables(0).Rows(i + 1)("hora_inicio")) = renglon Then
-                                        renglon_rw.SetValues(renglon_datos)
+                                        renglon_rw.SetValues(renglon_datos.Take(dv_horario.ColumnCount).ToArray())
                                         renglon_datos(LUNES) = "" : renglon_datos(MARTES) = "" : renglon_datos(MIERCOLES) = "" : renglon_datos(JUEVES) = "" : renglon_datos(VIERNES) = "" : renglon_datos(SABADO) = "" : renglon_datos(DOMINGO) = ""
 
                                         Exit Do
                                     Else
                                         ' Si es el mismo renglon
                                         If renglon_horas < CDbl(dataset_horario.Tables(0).Rows(i)("hora_final")) Then
-                                            renglon_rw.SetValues(renglon_datos)
+                                            renglon_rw.SetValues(renglon_datos.Take(dv_horario.ColumnCount).ToArray())
                                             renglon_datos(LUNES) = "" : renglon_datos(MARTES) = "" : renglon_datos(MIERCOLES) = "" : renglon_datos(JUEVES) = "" : renglon_datos(VIERNES) = "" : renglon_datos(SABADO) = "" : renglon_datos(DOMINGO) = ""
 
                                             renglon = Regresa_renglon(renglon_horas)
 
                                         ElseIf renglon_horas >= CDbl(dataset_horario.Tables(0).Rows(i)("hora_final")) Then
 
-                                            renglon_rw.SetValues(renglon_datos)
+                                            renglon_rw.SetValues(renglon_datos.Take(dv_horario.ColumnCount).ToArray())
                                             renglon_datos(LUNES) = "" : renglon_datos(MARTES) = "" : renglon_datos(MIERCOLES) = "" : renglon_datos(JUEVES) = "" : renglon_datos(VIERNES) = "" : renglon_datos(SABADO) = "" : renglon_datos(DOMINGO) = ""
                                             Exit Do
                                         Else

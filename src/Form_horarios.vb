@@ -421,8 +421,11 @@ Public Class Form_horarios
         dv_horario.Rows.Clear()
         Inserta_Nombre_Renglones_horarios()
 
-        lista_col_fondo_horarios = Genera_colores_materias(dataset_horario.Tables(0), ciclo_actual, periodo_actual)
-        Muestra_Horario_Materias(plan, carrera, generacion)
+        ' With no classes in the term the grid keeps only its hour rows.
+        If Not dataset_horario Is Nothing Then
+            lista_col_fondo_horarios = Genera_colores_materias(dataset_horario.Tables(0), ciclo_actual, periodo_actual)
+            Muestra_Horario_Materias(plan, carrera, generacion)
+        End If
 
         lab_meses_h.Text = Muestra_rango_meses(ciclo_actual, periodo_actual)
         lab_meses_h.Refresh()

@@ -165,7 +165,7 @@ Public Class ServidorTDS
         Dim base As String = Encoding.Unicode.GetString(login, BitConverter.ToUInt16(login, 68), 2 * BitConverter.ToUInt16(login, 70))
 
         Cambio_Entorno(w, 1, Cadena_B(base), Cadena_B("master"))
-        Cambio_Entorno(w, 7, New Byte() {5, &H9, &H4, &HD0, &H0, &H34}, New Byte() {0})
+        Cambio_Entorno(w, 7, New Byte() {5}.Concat(COLACION).ToArray(), New Byte() {0})
         Cambio_Entorno(w, 4, Cadena_B(BitConverter.ToInt32(login, 8).ToString()), Cadena_B("4096"))
 
         Dim programa() As Byte = Cadena_B("ServidorSQL")

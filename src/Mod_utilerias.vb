@@ -20,7 +20,7 @@ Module Mod_utilerias
     Friend Function EsNumerico(ByVal str_rpe As String) As Boolean
 
         Dim chr_digitos As Char
-        For int As UInt16 = 0 To str_rpe.Length - 1
+        For int As Integer = 0 To str_rpe.Length - 1
             chr_digitos = str_rpe(int)
             ' Each character is tested on its own, so any single non-numeric character makes the
             ' whole text fail.

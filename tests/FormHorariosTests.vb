@@ -112,4 +112,10 @@ Public Class UtileriasTests
         Assert.Equal({9, 0}, {hora, minuto})
     End Sub
 
+    <Fact>
+    Public Sub EsNumerico_de_texto_vacio_no_se_desborda()
+        Assert.True(EsNumerico(""))
+        Assert.False(EsNumerico("12a"))
+    End Sub
+
 End Class

@@ -398,6 +398,7 @@ Public Class Form_horarios
     Private Sub dv_horario_Scroll1(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dv_horario.Scroll
         cb_cicloescolarperiodo_h.Focus()
         dv_horario.SuspendLayout()
+        dv_horario.ResumeLayout()
 
     End Sub
 
@@ -406,6 +407,7 @@ Public Class Form_horarios
         cb_cicloescolarperiodo_h.Refresh()
         Label31.Refresh()
         dv_horario.SuspendLayout()
+        dv_horario.ResumeLayout()
 
     End Sub
 
@@ -430,6 +432,7 @@ Public Class Form_horarios
         lab_meses_h.Text = Muestra_rango_meses(ciclo_actual, periodo_actual)
         lab_meses_h.Refresh()
         dv_horario.SuspendLayout()
+        dv_horario.ResumeLayout()
 
     End Sub
 

@@ -114,11 +114,11 @@ Module Mod_utilerias
 
             If Bolok Then
 
-                Dim fs As New FileStream(str_archivo, FileMode.Open)
+                Dim fs As New FileStream(str_archivo, FileMode.Open, FileAccess.Read)
                 Dim fic As New FileInfo(str_archivo)
                 Dim nbytes As Long = fic.Length
                 Dim MyDataArray As Long = Convert.ToInt32(nbytes)
-                imagen = New Byte(MyDataArray) {}
+                imagen = New Byte(MyDataArray - 1) {}
                 fs.Read(imagen, 0, MyDataArray)
                 fs.Close()
 

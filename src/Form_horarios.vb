@@ -252,7 +252,7 @@ Public Class Form_horarios
         Dim str_materia As String
         Dim renglon_rw As DataGridViewRow
         Dim renglon_horas As Double = 0
-        Dim nombre_metodo As String = ""
+        Dim texto_celda As String = ""
 
         Dim profesor As String
         Dim renglon As HORAS
@@ -321,9 +321,9 @@ Public Class Form_horarios
                                 ' days in the same hour.
                                 For col = LUNES To SABADO
 
-                                    nombre_metodo = renglon_rw.Cells(col).DataGridView(col, renglon).Value
+                                    texto_celda = renglon_rw.Cells(col).DataGridView(col, renglon).Value
 
-                                    If Not nombre_metodo Is Nothing Then renglon_datos(col) = nombre_metodo
+                                    If Not texto_celda Is Nothing Then renglon_datos(col) = texto_celda
                                 Next
                                 ' Each character of "dias" is one day digit, where 1 is Monday. A
                                 ' value of "135" fills Monday, Wednesday and Friday. Only digits 1
@@ -391,11 +391,11 @@ Public Class Form_horarios
 
     End Sub
 
-    Private Sub cb_cicloescolarperiodo_h_ValueMemberChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cb_cicloescolarperiodo_h.TextChanged
+    Private Sub cb_cicloescolarperiodo_h_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cb_cicloescolarperiodo_h.TextChanged
 
     End Sub
 
-    Private Sub dv_horario_Scroll1(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dv_horario.Scroll
+    Private Sub dv_horario_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dv_horario.Scroll
         cb_cicloescolarperiodo_h.Focus()
         dv_horario.SuspendLayout()
         dv_horario.ResumeLayout()

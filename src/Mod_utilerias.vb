@@ -117,9 +117,9 @@ Module Mod_utilerias
                 Dim fs As New FileStream(str_archivo, FileMode.Open, FileAccess.Read)
                 Dim fic As New FileInfo(str_archivo)
                 Dim nbytes As Long = fic.Length
-                Dim MyDataArray As Long = Convert.ToInt32(nbytes)
-                imagen = New Byte(MyDataArray - 1) {}
-                fs.Read(imagen, 0, MyDataArray)
+                Dim longitud As Long = Convert.ToInt32(nbytes)
+                imagen = New Byte(longitud - 1) {}
+                fs.Read(imagen, 0, longitud)
                 fs.Close()
 
                 Return True

@@ -30,7 +30,7 @@ Friend Class CSQL
                     MessageBox.Show("EN ESTE MOMENTO NO SE ENCUENTRA DISPONIBLE LA INFORMACION" & vbCrLf & vbCrLf & "ESTAN ACTUALIZANDOSE LOS DATOS", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Else
 
-                        MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & vbCrLf & exp.Message.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & vbCrLf & exp.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Return False
         End Try
@@ -90,7 +90,7 @@ Friend Class CSQL
 
             End If
         Catch ex As Exception
-            MessageBox.Show("Al Consultar los Horarios" & vbCrLf & ex.Message.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Al Consultar los Horarios" & vbCrLf & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Reached on an empty result, a failed connection check or an exception, so the connection
         ' is always closed before returning Nothing.

@@ -117,7 +117,7 @@ Public Class Form_horarios
         sqlconexion = sqlconection
 
 
-        My.Settings.ChangeConnectionString = sqlconection.ConnectionString.ToString
+        My.Settings.ChangeConnectionString = sqlconection.ConnectionString
         TopMost = True
         plan = plan1
         carrera = carrera1
@@ -156,7 +156,7 @@ Public Class Form_horarios
             lab_meses_h.Visible = False
             Me.Visible = True
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Me.Close()
         End Try
 
@@ -248,7 +248,7 @@ Public Class Form_horarios
 
         Dim dia As DIAS
         Dim hora_inicio As Int16 = 0
-        Dim i, j As Int16
+        Dim i As Int16
         Dim str_materia As String
         Dim renglon_rw As DataGridViewRow
         Dim renglon_horas As Double = 0
@@ -444,7 +444,6 @@ Public Class Form_horarios
     ''' </summary>
     Private Function Genera_lista_materias(ByVal DT_horarios As DataTable, ByVal ciclo As String, ByVal periodo As String) As ArrayList
         Dim i As Int16
-        Dim j As Int16
 
 
         If Not lista_materias Is Nothing Then
@@ -600,7 +599,7 @@ Public Class Form_horarios
                 MessageBox.Show("EN ESTE MOMENTO NO SE ENCUENTRA DISPONIBLE LA INFORMACION" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "ESTAN ACTUALIZANDOSE LOS DATOS", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
             Else
-                MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & Chr(13) & Chr(10) & sqlex.Message.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & Chr(13) & Chr(10) & sqlex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Return False
         End Try

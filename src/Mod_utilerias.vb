@@ -104,7 +104,6 @@ Module Mod_utilerias
         Try
             Dim ArchivoAbrir As New OpenFileDialog()
             ArchivoAbrir.Filter = "Todos los archivos JPG|*.jpg"
-            Dim SiNo As String = ArchivoAbrir.Filter
             ArchivoAbrir.Title = "Abrir un Archivo JPG"
             ' Cancelling the dialog returns False and leaves imagen as it was.
             If ArchivoAbrir.ShowDialog() = DialogResult.OK Then
@@ -154,7 +153,7 @@ Module Mod_utilerias
 
             'si se desea extraer la imagen para asignar 
             'a otro control tal como un picturebox, usar:
-            Return CType(mifoto2, Bitmap)
+            Return mifoto2
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "No se puede mostrar fotografia", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -169,13 +168,12 @@ Module Mod_utilerias
         Try
             Dim mifoto2 As Bitmap
             Dim mifoto1() As Byte = imagen
-            Dim ms_foto As New MemoryStream(mifoto1)
 
             ' The stream is left open because a Bitmap built from a stream needs that stream for
             ' its whole lifetime.
             mifoto2 = New Bitmap(New MemoryStream(mifoto1))
 
-            Return CType(mifoto2, Bitmap)
+            Return mifoto2
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "No se puede mostrar fotografia", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -190,7 +188,7 @@ Module Mod_utilerias
                                               ByVal minutos As Integer) As Integer
 
         ' Example: 7 hours and 30 minutes gives 450.
-        Return CInt((horas * 60) + minutos)
+        Return (horas * 60) + minutos
 
     End Function
 

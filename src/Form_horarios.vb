@@ -178,7 +178,7 @@ Public Class Form_horarios
 
 
         ' CR LF splits the corner header into two lines.
-        dv_horario.TopLeftHeaderCell.Value = "HORAS" & Chr(13) & Chr(10) & "DIAS"
+        dv_horario.TopLeftHeaderCell.Value = "HORAS" & vbCrLf & "DIAS"
 
         ' Rows must be added in this order so that row index equals the HORAS value.
         dv_horario.Rows.Add()
@@ -307,8 +307,8 @@ Public Class Form_horarios
                                     profesor = "TEMPORAL DESCONOCIDO"
                                 End If
                                 str_materia = CStr(dataset_horario.Tables(0).Rows(i)("materias")) & _
-                                              Chr(13) + Chr(10) & _
-                                              profesor & Chr(13) & Chr(10) & _
+                                              vbCrLf & _
+                                              profesor & vbCrLf & _
                                               CStr(dataset_horario.Tables(0).Rows(i)("clave_materia")) & _
                                               " " & CStr(dataset_horario.Tables(0).Rows(i)("clave_grupo")) & _
                                               "    " & CStr(dataset_horario.Tables(0).Rows(i)("clave_salon"))
@@ -596,10 +596,10 @@ Public Class Form_horarios
             ' Error 4060 shows a data-unavailable notice instead of the server-not-found message.
             ' Both paths leave the connection closed and return False.
             If sqlex.Number = 4060 Then
-                MessageBox.Show("EN ESTE MOMENTO NO SE ENCUENTRA DISPONIBLE LA INFORMACION" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "ESTAN ACTUALIZANDOSE LOS DATOS", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show("EN ESTE MOMENTO NO SE ENCUENTRA DISPONIBLE LA INFORMACION" & vbCrLf & vbCrLf & "ESTAN ACTUALIZANDOSE LOS DATOS", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
             Else
-                MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & Chr(13) & Chr(10) & sqlex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("MENSAJE: NO se encontró el Servidor SQL" & vbCrLf & sqlex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Return False
         End Try

@@ -182,49 +182,49 @@ Public Class Form_horarios
 
         ' Rows must be added in this order so that row index equals the HORAS value.
         dv_horario.Rows.Add()
-        dv_horario.Rows(0).HeaderCell.Value = "7-8"
+        dv_horario.Rows(HORAS.SIETE).HeaderCell.Value = "7-8"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(1).HeaderCell.Value = "8-9"
+        dv_horario.Rows(HORAS.OCHO).HeaderCell.Value = "8-9"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(2).HeaderCell.Value = "9-10"
+        dv_horario.Rows(HORAS.NUEVE).HeaderCell.Value = "9-10"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(3).HeaderCell.Value = "10-11"
+        dv_horario.Rows(HORAS.DIEZ).HeaderCell.Value = "10-11"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(4).HeaderCell.Value = "11-12"
+        dv_horario.Rows(HORAS.ONCE).HeaderCell.Value = "11-12"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(5).HeaderCell.Value = "12-13"
+        dv_horario.Rows(HORAS.DOCE).HeaderCell.Value = "12-13"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(6).HeaderCell.Value = "13-14"
+        dv_horario.Rows(HORAS.TRECE).HeaderCell.Value = "13-14"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(7).HeaderCell.Value = "14-15"
+        dv_horario.Rows(HORAS.CATORCE).HeaderCell.Value = "14-15"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(8).HeaderCell.Value = "15-16"
+        dv_horario.Rows(HORAS.QUINCE).HeaderCell.Value = "15-16"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(9).HeaderCell.Value = "16-17"
+        dv_horario.Rows(HORAS.DIESYSEIS).HeaderCell.Value = "16-17"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(10).HeaderCell.Value = "17-18"
+        dv_horario.Rows(HORAS.DIESYSIETE).HeaderCell.Value = "17-18"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(11).HeaderCell.Value = "18-19"
+        dv_horario.Rows(HORAS.DIESYOCHO).HeaderCell.Value = "18-19"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(12).HeaderCell.Value = "19-20"
+        dv_horario.Rows(HORAS.DIESYNUEVE).HeaderCell.Value = "19-20"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(13).HeaderCell.Value = "20-21"
+        dv_horario.Rows(HORAS.VEINTE).HeaderCell.Value = "20-21"
 
         dv_horario.Rows.Add()
-        dv_horario.Rows(14).HeaderCell.Value = "21-22"
+        dv_horario.Rows(HORAS.VEINTIUNA).HeaderCell.Value = "21-22"
 
     End Sub
 
@@ -524,35 +524,35 @@ Public Class Form_horarios
         horas_minutos = Convierte_Horas_a_Minutos(hora, minuto)
 
         If horas_minutos < 8 * 60 Then
-            renglon = 0
+            renglon = HORAS.SIETE
         ElseIf horas_minutos < 9 * 60 Then
-            renglon = 1
+            renglon = HORAS.OCHO
         ElseIf horas_minutos < 10 * 60 Then
-            renglon = 2
+            renglon = HORAS.NUEVE
         ElseIf horas_minutos < 11 * 60 Then
-            renglon = 3
+            renglon = HORAS.DIEZ
         ElseIf horas_minutos < 12 * 60 Then
-            renglon = 4
+            renglon = HORAS.ONCE
         ElseIf horas_minutos < 13 * 60 Then
-            renglon = 5
+            renglon = HORAS.DOCE
         ElseIf horas_minutos < 14 * 60 Then
-            renglon = 6
+            renglon = HORAS.TRECE
         ElseIf horas_minutos < 15 * 60 Then
-            renglon = 7
+            renglon = HORAS.CATORCE
         ElseIf horas_minutos < 16 * 60 Then
-            renglon = 8
+            renglon = HORAS.QUINCE
         ElseIf horas_minutos < 17 * 60 Then
-            renglon = 9
+            renglon = HORAS.DIESYSEIS
         ElseIf horas_minutos < 18 * 60 Then
-            renglon = 10
+            renglon = HORAS.DIESYSIETE
         ElseIf horas_minutos < 19 * 60 Then
-            renglon = 11
+            renglon = HORAS.DIESYOCHO
         ElseIf horas_minutos < 20 * 60 Then
-            renglon = 12
+            renglon = HORAS.DIESYNUEVE
         ElseIf horas_minutos < 21 * 60 Then
-            renglon = 13
+            renglon = HORAS.VEINTE
         ElseIf horas_minutos < 22 * 60 Then
-            renglon = 14
+            renglon = HORAS.VEINTIUNA
         End If
 
         Return renglon
